@@ -10,7 +10,6 @@ Public Class Form1Tests
     Private WithEvents answerer As New Timer With {.Interval = 50}
 
     Public Sub New()
-        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         form = New Form1()
         form.Show()
         answerer.Start()
