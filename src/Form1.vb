@@ -4,8 +4,9 @@ Public Class Form1
     'フォームロード時に画面に諸元を表示
     Private drawFlag As Boolean = False
     Private MaxNUM As Integer = 500 '上限値
+    Private DrawNUM As Integer '描画した上限値
     Private DevNUM As Integer = 24   '分割数
-    Private angle As Integer         '円の等分角
+    Private angle As Double          '円の等分角
     Private PrmCnt As Integer       'カウント数
     ''' <summary>
     ''' cnt is the used length of num, and num may be longer.
@@ -34,11 +35,14 @@ Public Class Form1
             MessageBox.Show("数値を入力してください。", "注意", MessageBoxButtons.OK)
             Exit Sub
         Else
-            MaxNUM = CInt(TextBox1.Text)
-            If MaxNUM > 10000 Then
+            If CDbl(TextBox1.Text) > 10000 Then
                 MessageBox.Show("最大値を超えています。10,000以内にしてください。", "注意", MessageBoxButtons.OK)
                 Exit Sub
+            ElseIf CDbl(TextBox1.Text) < 2 Then
+                MessageBox.Show("最小値を下回っています。2以上にしてください。", "注意", MessageBoxButtons.OK)
+                Exit Sub
             End If
+            MaxNUM = CInt(TextBox1.Text)
         End If
         Button1.Enabled = False  '素数描画ボタン使用不能
         Button2.Enabled = False  '素数取得ボタン使用不能
@@ -55,11 +59,10 @@ Public Class Form1
         Call SetPrmNums(DevNUM)
 
         Dim ang = 360 / DevNUM
-        ' Assigning to an Integer rounds, e.g. 24 spokes give exactly 15, but 7 give 51.43 and
-        ' store 51.
         angle = ang '度（°）で計算。
 
         '素数描画フラグ設定
+        DrawNUM = MaxNUM
         drawFlag = True
 
         'キャンバス（Panel2）を更新して素数描画（Panel2_Paintイベント内で）を実行
@@ -152,7 +155,7 @@ Public Class Form1
     Private Sub PrimeDraw()
         Dim i As Integer, j As Integer, k As Integer
         ' For example, 500 \ 24 gives 20 rings.
-        Dim maxNum2 As Integer = MaxNUM \ DevNUM  '輪の数
+        Dim maxNum2 As Integer = DrawNUM \ DevNUM  '輪の数
         Dim m As Integer, n As Integer, distNum As Integer
         Dim cX As Integer = CInt(Panel2.Width / 2) 'キャンバス中心
         Dim cY As Integer = CInt(Panel2.Height / 2) 'キャンバス中心
@@ -176,13 +179,13 @@ Public Class Form1
         Dim myPenGray As New Pen(Color.Gray, 1)
         ' Spokes reach one step past the last ring, because the largest quotient puts a dot at
         ' ring maxNum2 + 1.
-        For i = 0 To 360 Step angle
+        For i = 0 To DevNUM - 1
             g.ResetTransform()
             '図形のTransform（変換？）を回転
             Dim matrix As New System.Drawing.Drawing2D.Matrix
             ' The rotation runs before the appended move to the centre, so (0, -r) points up and
             ' larger angles turn clockwise on screen.
-            matrix.Rotate(i)
+            matrix.Rotate(i * angle)
             matrix.Translate(cX, cY, System.Drawing.Drawing2D.MatrixOrder.Append)  '平行移動行列
             g.Transform = matrix
             '描画
@@ -247,11 +250,14 @@ Public Class Form1
             MessageBox.Show("数値を入力してください。", "注意", MessageBoxButtons.OK)
             Exit Sub
         Else
-            MaxNUM = CInt(TextBox1.Text)
-            If MaxNUM > 100000000 Then
+            If CDbl(TextBox1.Text) > 100000000 Then
                 MessageBox.Show("最大値を超えています。1億以内にしてください。", "注意", MessageBoxButtons.OK)
                 Exit Sub
+            ElseIf CDbl(TextBox1.Text) < 2 Then
+                MessageBox.Show("最小値を下回っています。2以上にしてください。", "注意", MessageBoxButtons.OK)
+                Exit Sub
             End If
+            MaxNUM = CInt(TextBox1.Text)
         End If
 
         'ProgressBarを設定

@@ -30,6 +30,18 @@ Public Class Form1Tests
         Next
     End Sub
 
+    ' The mark of a prime, drawn on the screen, is read where its spoke and ring put it.
+    Private Function MarkIsRed(prime As Integer, spokes As Integer, limit As Integer) As Boolean
+        Dim cX = CInt(form.Panel2.Width / 2), cY = CInt(form.Panel2.Height / 2)
+        Dim dist = Math.Min(CInt(cX / (limit \ spokes + 1)), CInt(cY / (limit \ spokes + 1)))
+        Dim r = (prime \ spokes + 1) * dist, a = (prime Mod spokes) * 2 * Math.PI / spokes
+        Dim at = form.Panel2.PointToScreen(New Point(CInt(cX + r * Math.Sin(a)), CInt(cY - r * Math.Cos(a))))
+        Using pixel As New Bitmap(1, 1), g = Graphics.FromImage(pixel)
+            g.CopyFromScreen(at, Point.Empty, New Size(1, 1))
+            Return pixel.GetPixel(0, 0).ToArgb() = Color.Red.ToArgb()
+        End Using
+    End Function
+
     Private Sub WaitUntil(done As Func(Of Boolean))
         Dim limit = Date.Now.AddSeconds(30)
         Do Until done() OrElse Date.Now > limit
@@ -56,6 +68,24 @@ Public Class Form1Tests
         Assert.Equal("全25個", form.lbCnt.Text)
         Assert.Equal("※２個以上の素数を含む放射線の数は6本中2本", form.lbComments.Text)
         Assert.True(form.Button2.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub MarksSitOnTheirSpokesWhenTheCountDoesNotDivide360()
+        form.NumericUpDown1.Value = 100
+        form.Button1.PerformClick()
+        Assert.True(MarkIsRed(499, 100, 500))
+    End Sub
+
+    <Fact>
+    Public Sub ABackgroundRunLeavesTheDrawnCircle()
+        form.TextBox1.Text = "1000"
+        form.Button1.PerformClick()
+        form.TextBox1.Text = "30"
+        form.Button2.PerformClick()
+        WaitUntil(Function() form.Button2.Enabled)
+        form.Panel2.Refresh()
+        Assert.True(MarkIsRed(857, 24, 1000))
     End Sub
 
     <Fact>
