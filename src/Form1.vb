@@ -60,9 +60,9 @@ Public Class Form1
 
         Dim ang = 360 / DevNUM
         angle = ang '度（°）で計算。
+        DrawNUM = MaxNUM '再描画も同じ上限値で
 
         '素数描画フラグ設定
-        DrawNUM = MaxNUM
         drawFlag = True
 
         'キャンバス（Panel2）を更新して素数描画（Panel2_Paintイベント内で）を実行
