@@ -58,8 +58,7 @@ Public Class Form1
         '輪の等分数により各輪の数値を集計
         Call SetPrmNums(DevNUM)
 
-        Dim ang = 360 / DevNUM
-        angle = ang '度（°）で計算。
+        angle = 360 / DevNUM '度（°）で計算。
         DrawNUM = MaxNUM '再描画も同じ上限値で
 
         '素数描画フラグ設定
