@@ -154,14 +154,14 @@ Public Class Form1
     Private Sub PrimeDraw()
         Dim i As Integer, j As Integer, k As Integer
         ' For example, 500 \ 24 gives 20 rings.
-        Dim maxNum2 As Integer = DrawNUM \ DevNUM  '輪の数
+        Dim ringCnt As Integer = DrawNUM \ DevNUM  '輪の数
         Dim m As Integer, n As Integer, distNum As Integer
         Dim cX As Integer = CInt(Panel2.Width / 2) 'キャンバス中心
         Dim cY As Integer = CInt(Panel2.Height / 2) 'キャンバス中心
         ' Dividing by rings + 1 leaves room for that extra step; the smaller of the two spacings
         ' keeps the circles inside the panel.
-        m = CInt(cX / (maxNum2 + 1))  '横方向の輪の間隔
-        n = CInt(cY / (maxNum2 + 1))  '縦方向の輪の間隔
+        m = CInt(cX / (ringCnt + 1))  '横方向の輪の間隔
+        n = CInt(cY / (ringCnt + 1))  '縦方向の輪の間隔
         distNum = m
         If m > n Then distNum = n
 
@@ -170,14 +170,14 @@ Public Class Form1
         'キャンバス（Panel2）を白で塗りつぶす。
         g.Clear(Color.White)
 
-        For k = 1 To maxNum2
+        For k = 1 To ringCnt
             g.DrawEllipse(myPenBlue, cX - distNum * k, cY - distNum * k, (distNum * k) * 2, (distNum * k) * 2)
         Next
 
         '各輪の数だけの放射線
         Dim myPenGray As New Pen(Color.Gray, 1)
         ' Spokes reach one step past the last ring, because the largest quotient puts a dot at
-        ' ring maxNum2 + 1.
+        ' ring ringCnt + 1.
         For i = 0 To DevNUM - 1
             g.ResetTransform()
             '図形のTransform（変換？）を回転
@@ -189,21 +189,21 @@ Public Class Form1
             g.Transform = matrix
             '描画
 
-            g.DrawLine(myPenGray, 0, 0, 0, -distNum * (maxNum2 + 1))
+            g.DrawLine(myPenGray, 0, 0, 0, -distNum * (ringCnt + 1))
         Next
 
         '丸印の大きさ
-        Dim m2 As Integer
+        Dim markRadius As Integer
         ' Index 1 is the large mark.
         If ComboBox1.SelectedIndex = 1 Then
-            m2 = 5
+            markRadius = 5
         Else
-            m2 = 2
+            markRadius = 2
         End If
 
         Dim myBrushBlack As New SolidBrush(Color.Black)
         Dim myBrushRed As New SolidBrush(Color.Red)
-        Dim ii As Integer = 0
+        Dim multiPrmSpokeCnt As Integer = 0
         For i = 0 To prmNum2.Length - 1
             '素数を含む場合
             If (prmNum2(i).cnt > 0) Then
@@ -225,18 +225,18 @@ Public Class Form1
                     '描画
 
                     If Num <= 3 Then
-                        g.FillEllipse(myBrushBlack, 0 - m2, 0 - radiusX - m2, m2 * 2, m2 * 2) '素数を示す小円の描画
+                        g.FillEllipse(myBrushBlack, 0 - markRadius, 0 - radiusX - markRadius, markRadius * 2, markRadius * 2) '素数を示す小円の描画
                     Else
-                        g.FillEllipse(myBrushRed, 0 - m2, 0 - radiusX - m2, m2 * 2, m2 * 2) '素数を示す小円の描画
+                        g.FillEllipse(myBrushRed, 0 - markRadius, 0 - radiusX - markRadius, markRadius * 2, markRadius * 2) '素数を示す小円の描画
                     End If
 
                 Next
 
-                If prmNum2(i).cnt > 1 Then ii += 1
+                If prmNum2(i).cnt > 1 Then multiPrmSpokeCnt += 1
 
             End If
         Next
-        lbComments.Text = "※２個以上の素数を含む放射線の数は" & DevNUM.ToString & "本中" & ii.ToString & "本"
+        lbComments.Text = "※２個以上の素数を含む放射線の数は" & DevNUM.ToString & "本中" & multiPrmSpokeCnt.ToString & "本"
     End Sub
 
     '起動時（ボタンクリック直後)
