@@ -225,9 +225,9 @@ Public Class Form1
                     '描画
 
                     If Num <= 3 Then
-                        g.FillEllipse(myBrushBlack, 0 - markRadius, 0 - radiusX - markRadius, markRadius * 2, markRadius * 2) '素数を示す小円の描画
+                        g.FillEllipse(myBrushBlack, -markRadius, -radiusX - markRadius, markRadius * 2, markRadius * 2) '素数を示す小円の描画
                     Else
-                        g.FillEllipse(myBrushRed, 0 - markRadius, 0 - radiusX - markRadius, markRadius * 2, markRadius * 2) '素数を示す小円の描画
+                        g.FillEllipse(myBrushRed, -markRadius, -radiusX - markRadius, markRadius * 2, markRadius * 2) '素数を示す小円の描画
                     End If
 
                 Next
