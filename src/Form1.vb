@@ -210,24 +210,24 @@ Public Class Form1
                 For j = 0 To prmNum2(i).cnt - 1
                     Dim Num As Integer = prmNum2(i).num(j)
                     '輪の半径
-                    Dim radiusX As Integer = (Num \ DevNUM + 1) * distNum
+                    Dim ringRadius As Integer = (Num \ DevNUM + 1) * distNum
 
                     '放射線の角度
-                    Dim tmpAngle = (Num Mod DevNUM) * angle
+                    Dim spokeAngle = (Num Mod DevNUM) * angle
 
                     g.ResetTransform()
 
                     '図形のTransform（変換？）を回転
                     Dim matrix As New System.Drawing.Drawing2D.Matrix
-                    matrix.Rotate(tmpAngle)
+                    matrix.Rotate(spokeAngle)
                     matrix.Translate(cX, cY, System.Drawing.Drawing2D.MatrixOrder.Append)  '平行移動行列
                     g.Transform = matrix
                     '描画
 
                     If Num <= 3 Then
-                        g.FillEllipse(myBrushBlack, -markRadius, -radiusX - markRadius, markRadius * 2, markRadius * 2) '素数を示す小円の描画
+                        g.FillEllipse(myBrushBlack, -markRadius, -ringRadius - markRadius, markRadius * 2, markRadius * 2) '素数を示す小円の描画
                     Else
-                        g.FillEllipse(myBrushRed, -markRadius, -radiusX - markRadius, markRadius * 2, markRadius * 2) '素数を示す小円の描画
+                        g.FillEllipse(myBrushRed, -markRadius, -ringRadius - markRadius, markRadius * 2, markRadius * 2) '素数を示す小円の描画
                     End If
 
                 Next
