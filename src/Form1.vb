@@ -155,15 +155,15 @@ Public Class Form1
         Dim i As Integer, j As Integer, k As Integer
         ' For example, 500 \ 24 gives 20 rings.
         Dim ringCnt As Integer = DrawNUM \ DevNUM  '輪の数
-        Dim m As Integer, n As Integer, distNum As Integer
+        Dim distX As Integer, distY As Integer, distNum As Integer
         Dim cX As Integer = CInt(Panel2.Width / 2) 'キャンバス中心
         Dim cY As Integer = CInt(Panel2.Height / 2) 'キャンバス中心
         ' Dividing by rings + 1 leaves room for that extra step; the smaller of the two spacings
         ' keeps the circles inside the panel.
-        m = CInt(cX / (ringCnt + 1))  '横方向の輪の間隔
-        n = CInt(cY / (ringCnt + 1))  '縦方向の輪の間隔
-        distNum = m
-        If m > n Then distNum = n
+        distX = CInt(cX / (ringCnt + 1))  '横方向の輪の間隔
+        distY = CInt(cY / (ringCnt + 1))  '縦方向の輪の間隔
+        distNum = distX
+        If distX > distY Then distNum = distY
 
         Dim g As Graphics = Graphics.FromHwnd(Panel2.Handle)
         Dim myPenBlue As New Pen(Color.Blue, 1)
